@@ -349,7 +349,12 @@ Module SA
             End Try
 
         Else
-            System.Diagnostics.Process.Start(URL)
+            Try
+                System.Diagnostics.Process.Start(URL)
+            Catch ex As Exception
+                ' Mono on Linux cannot start a URL: the desktop's opener takes it.
+                Process.Start("xdg-open", URL)
+            End Try
         End If
 
     End Sub
@@ -471,8 +476,6 @@ Module SA
 
             Dim sline() As String = Split(strFileLine, "|")
             If sline(0) = "" Then Exit Do
-            NofObj += 1
-            ReDim Preserve MObjects(NofObj)
             objtr = sline(0)
             constln = sline(2)
 

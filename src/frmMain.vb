@@ -1306,7 +1306,7 @@ ended:
             ' far vedere il FOV
             If PSProg = "ASTAP" Then
 
-                MyFOV.imgpath = PlateSolvingPath + "\ImageToSolve.jpg"
+                MyFOV.imgpath = IO.Path.Combine(PlateSolvingPath, "ImageToSolve.jpg")
 
                 If System.IO.File.Exists(MyFOV.imgpath) Then
 
