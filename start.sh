@@ -34,5 +34,6 @@ mono build/simbad/SimbadStandIn.exe 8099 > build/simbad.log 2>&1 &
 export http_proxy=http://127.0.0.1:8099
 export PATH="$root/stubs:$PATH" MONO_IOMAP=all
 mkdir -p run/C:/temp
+[ -e run/c: ] || ln -s C: run/c:
 cd run
 exec mono ../build/app/SAManualGoTo.exe
