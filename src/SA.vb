@@ -337,6 +337,18 @@ Module SA
     End Function
 
 
+    ''' <summary>
+    ''' A declination given with its sign on the degrees, as the planetarium and SIMBAD give it, in
+    ''' the form calcola adds up and the solver readers give: the degree below, with minutes and
+    ''' seconds added, e.g. -5 23 27 gives "-6 36 33" and -0 30 0 gives "-1 30 0".
+    ''' </summary>
+    Public Function DecAdded(dec As String, m As String, s As String) As String
+        Dim arcsec As Integer = Math.Abs(CInt(Val(dec))) * 3600 + CInt(Val(m)) * 60 + Int(Val(s) + 0.5)
+        If Trim(dec).StartsWith("-") Then arcsec = -arcsec
+        Dim deg As Integer = Math.Floor(arcsec / 3600)
+        Return deg & " " & (arcsec - deg * 3600) \ 60 & " " & (arcsec - deg * 3600) Mod 60
+    End Function
+
     Public Sub NavigateWebURL(ByVal URL As String, Optional ByVal browser As String = "default")
         If browser <> "default" Then
             Try

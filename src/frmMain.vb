@@ -906,9 +906,10 @@ Public Class frmMain
             Dim lDECs As String = Int(Val(label_DEC) + 0.5).ToString
 
 
-            TextBox6.Text = lDECd
-            TextBox5.Text = lDECm
-            TextBox4.Text = lDECs
+            Dim dms() As String = Split(DecAdded(Label41.Text, lDECm, lDECs), " ")
+            TextBox6.Text = dms(0)
+            TextBox5.Text = dms(1)
+            TextBox4.Text = dms(2)
 
 
             ComboBox1.Text = cStellariumPos
@@ -995,7 +996,8 @@ Public Class frmMain
         If sl > 0 Then s = Mid(s, 1, sl - 1)
 
 
-        ris = s + "|" + cIdent
+        Dim radec() As String = Split(s, " ")
+        ris = radec(0) + " " + radec(1) + " " + radec(2) + " " + DecAdded(radec(3), radec(4), radec(5)) + " |" + cIdent
 ended:
 
         Return ris
@@ -1117,7 +1119,7 @@ ended:
             Dim cdecs As String = Int(Val(cdecm2) + 0.5).ToString
 
             ris = cRAh + " " + cRAm + " " + cRAs + " "
-            ris = ris + cDecD + " " + cdecm + " " + cdecs + " |" + cInfo
+            ris = ris + DecAdded([cDEC], cdecm, cdecs) + " |" + cInfo
 
         Catch exception As Exception
 
@@ -1251,7 +1253,7 @@ ended:
             Dim cdecs As String = Int(Val(cdecm2) + 0.5).ToString
 
             ris = ctarget + "|" + cRAh + " " + cRAm + " " + cRAs + " "
-            ris = ris + cDecD + " " + cdecm + " " + cdecs + " |" + [ctype] + "|" + cinfo
+            ris = ris + DecAdded([cDEC], cdecm, cdecs) + " |" + [ctype] + "|" + cinfo
 
 
         Catch exception As Exception

@@ -32,8 +32,8 @@ Public Class FovTests
         WaitFor(Function() SA.LastSolvedTime <> Nothing, 7)
         File.WriteAllText(Path.Combine(folder, "imagetosolve.ini"), PlateSolvingTests.Astap)
         File.SetLastWriteTime(Path.Combine(folder, "imagetosolve.ini"), If(SA.LastSolvedTime > Now, SA.LastSolvedTime, Now).AddSeconds(2))
-        Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of frmFOV)().Any(), 8))
-        Dim fov = Application.OpenForms.OfType(Of frmFOV)().Single()
+        Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of frmFOV)().Any(Function(w) w.Visible), 8))
+        Dim fov = Application.OpenForms.OfType(Of frmFOV)().Single(Function(w) w.Visible)
 
         Assert.Equal(f.Left + f.Width, fov.Left)
         Assert.Equal(New Size(400, 300), fov.PictureBox1.Image.Size)
@@ -74,7 +74,7 @@ Public Class FovTests
         Assert.InRange(Sexagesimal(fov.TextBox2.Text) * 15, 86.81, 86.83)
         Assert.StartsWith("-5 48 ", fov.TextBox1.Text)
         Assert.InRange(Sexagesimal(fov.TextBox1.Text), -4.1905, -4.1895)
-        fov.Hide()
+        fov.Close()
     End Sub
 
     <Fact>

@@ -17,7 +17,7 @@ Public Class MainWindowTests
         Assert.Equal("Sirius - Alpha CMa", SA.stars(19).name)
         Assert.Equal(10, f.ComboBox1.Items.Count)
         Assert.True(f.GroupBox4.Visible)
-        Assert.False(File.Exists("C:\temp\results.txt"))
+        Assert.False(File.Exists("C:/temp/results.txt"))
     End Sub
 
     <Fact>

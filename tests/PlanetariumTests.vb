@@ -56,6 +56,15 @@ Public Class PlanetariumTests
     End Sub
 
     <Fact>
+    Public Sub ASouthernDeclinationIsTakenAsTheProgramAddsItUp()
+        server.Answer = Function(q) LocalServer.Recorded("m31.html").Replace("+41°16'21.3", "-0°30'00.0")
+
+        Assert.Empty(Search("M 31"))
+        Assert.Equal({"-1", "30", "0"}, Target().Skip(3))
+        Assert.Equal("-0.50", Format(SA.MObjects(111).DEC.deg + SA.MObjects(111).DEC.m / 60, "0.00"))
+    End Sub
+
+    <Fact>
     Public Sub SearchFallsBackToSimbadForANameThePlanetariumDoesNotKnow()
         server.Answer = Function(q) If(q.StartsWith("/simbad/sim-id?Ident=3C 273"), SimbadPage, Nothing)
 
@@ -96,7 +105,7 @@ Public Class PlanetariumTests
 
         Assert.Equal("Grande Nebulosa di Orione (Nebulosa di Orione - Orion A)", main.ComboBox2.Text)
         Assert.Equal(main.ComboBox2.Text, main.TextBox16.Text)
-        Assert.Equal({"5", "35", "19", "-5", "23", "27"}, Target())
+        Assert.Equal({"5", "35", "19", "-6", "36", "33"}, Target())
         Assert.Equal("Regione H II", main.Label2.Text)
         Assert.True(main.Button6.Visible)
     End Sub
@@ -107,7 +116,7 @@ Public Class PlanetariumTests
         main.Button9.PerformClick()
 
         Assert.Equal({"5h35m18.70s", "-5°23'27.1"}, {main.Label40.Text, main.Label41.Text})
-        Assert.Equal({"5", "35", "19", "-5", "23", "27"}, {main.TextBox1.Text, main.TextBox2.Text, main.TextBox3.Text, main.TextBox6.Text, main.TextBox5.Text, main.TextBox4.Text})
+        Assert.Equal({"5", "35", "19", "-6", "36", "33"}, {main.TextBox1.Text, main.TextBox2.Text, main.TextBox3.Text, main.TextBox6.Text, main.TextBox5.Text, main.TextBox4.Text})
         Assert.StartsWith("Grande Nebulosa di Orione (Nebulosa di Orione - Orion A)", main.ComboBox1.Text)
         Assert.Equal("RA/DEC from Stellarium", main.Label1.Text)
         Assert.True(main.GroupBox4.Visible)

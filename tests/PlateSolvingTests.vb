@@ -22,6 +22,7 @@ Public Class PlateSolvingTests
     Public Sub ANewSolutionBecomesTheReference()
         Dim f = StartMain(New Dictionary(Of String, Object) From {{"PlateSolvingPath", folder}, {"targetindex", 42}})
         WaitFor(Function() SA.LastSolvedTime <> Nothing, 7)
+        Dim windows = Application.OpenForms.Count
         Write("imagetosolve.ini", Astap)
         IO.File.SetLastWriteTime(Path.Combine(folder, "imagetosolve.ini"), If(SA.LastSolvedTime > Now, SA.LastSolvedTime, Now).AddSeconds(2))
 
@@ -30,7 +31,7 @@ Public Class PlateSolvingTests
         Assert.Equal("RA/DEC from Plate solving", f.Label1.Text)
         Assert.Equal("0.03", f.TextBox13.Text)
         Assert.True(f.GroupBox4.Visible)
-        Assert.Empty(Application.OpenForms.OfType(Of frmFOV)())
+        Assert.Equal(windows, Application.OpenForms.Count)
     End Sub
 
     <Fact>
