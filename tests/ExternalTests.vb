@@ -29,12 +29,16 @@ Public Class ExternalTests
         Dim f = StartMain()
         Dim notepad As New FakeCommand("notepad.exe")
         Dim program = Process.Start(New ProcessStartInfo("mono", Path.Combine(Application.StartupPath, "SAManualGoTo.exe")) With {.UseShellExecute = False})
-        Threading.Thread.Sleep(3000)
-        Click(f.Button12)
-        Click(f.Button12)
-        Click(f.Button2)
-
-        Assert.True(program.WaitForExit(20000))
+        Try
+            Process.Start(New ProcessStartInfo("xdotool", "search --sync --name ""Star Adventurer Manual GoTo""") With {.UseShellExecute = False}).WaitForExit(20000)
+            Threading.Thread.Sleep(2000)
+            Click(f.Button12)
+            Click(f.Button12)
+            Click(f.Button2)
+            Assert.True(program.WaitForExit(20000))
+        Finally
+            If Not program.HasExited Then program.Kill()
+        End Try
         Assert.True(WaitFor(Function() File.Exists(notepad.Log)))
         Assert.EndsWith("results.txt", File.ReadAllText(notepad.Log).Trim())
         Dim lines = File.ReadAllLines("C:\temp\results.txt")
