@@ -892,8 +892,6 @@ Public Class frmMain
 
             ' gradi
             sl = InStr(label_DEC, "°")
-            ' Val drops a leading "+" and zeros: "+05" gives "5".
-            Dim lDECd As String = Val(Strings.Left(label_DEC, sl - 1)).ToString
             label_DEC = Mid(label_DEC, sl + 1)
 
 
@@ -1107,7 +1105,6 @@ ended:
 
             ' gradi
             sl = InStr([cDEC], "°")
-            Dim cDecD As String = Val(Strings.Left([cDEC], sl - 1)).ToString
             Dim cdecd2 As String = Mid([cDEC], sl + 1)
 
             ' minuti
@@ -1241,7 +1238,6 @@ ended:
 
             ' gradi
             sl = InStr([cDEC], "°")
-            Dim cDecD As String = Val(Strings.Left([cDEC], sl - 1)).ToString
             Dim cdecd2 As String = Mid([cDEC], sl + 1)
 
             ' minuti
