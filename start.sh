@@ -15,7 +15,7 @@ if [ -z "$DISPLAY" ]; then
 fi
 
 config=$(find "$HOME/.local/share" "$HOME/.config" -name user.config -path '*SAManualGoTo*' 2> /dev/null | head -n 1)
-port=$( [ -n "$config" ] && grep -A1 'name="StellariumPort"' "$config" | sed -n 's:.*<value>\(.*\)</value>.*:\1:p')
+port=$( [ -z "$config" ] || grep -A1 'name="StellariumPort"' "$config" | sed -n 's:.*<value>\(.*\)</value>.*:\1:p')
 port=${port:-8090}
 if ! curl -s -o /dev/null "http://localhost:$port/api/main/status"; then
   mkdir -p build/stellarium
