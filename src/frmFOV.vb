@@ -55,6 +55,8 @@ New Single() {VRIB_LUMINOSITA, VRIB_LUMINOSITA, VRIB_LUMINOSITA, 0, 1}}
         Attributi.SetColorMatrix(VRIB_MATRICE_FAU)
         I.DrawImage(Immagine_ausiliaria, Rect, 0, 0, Immagine.Width, Immagine.Height, Drawing.GraphicsUnit.Pixel, Attributi)
         I.Dispose()
+        Immagine_ausiliaria.Dispose()
+        Attributi.Dispose()
         Return Immagine
     End Function
     Public Function IngAC_IMMAGINE_CONTRASTO(ByVal Immagine As Drawing.Bitmap, ByVal Contrasto As Single) As Drawing.Bitmap
@@ -88,6 +90,8 @@ New Single() {0.001, 0.001, 0.001, 0, 1}}
         Attributi.SetColorMatrix(VRIB_MATRICE_FAU)
         I.DrawImage(Immagine_ausiliaria, Rect, 0, 0, Immagine.Width, Immagine.Height, Drawing.GraphicsUnit.Pixel, Attributi)
         I.Dispose()
+        Immagine_ausiliaria.Dispose()
+        Attributi.Dispose()
         Return Immagine
     End Function
     Public Sub DisplayCenterFOV()
@@ -124,7 +128,7 @@ New Single() {0.001, 0.001, 0.001, 0, 1}}
 
         TextBox5.Text = x1.ToString
         TextBox6.Text = y1.ToString
-        Dim ra_double As Double = 2 * (x1 * SA.MyFOV.CD1_1 + y1 * SA.MyFOV.CD1_2) + image_ra0
+        Dim ra_double As Double = (x1 * SA.MyFOV.CD1_1 + y1 * SA.MyFOV.CD1_2) / Math.Cos(SA.MyFOV.dec_rad) + image_ra0
         Dim dec_double As Double = x1 * SA.MyFOV.CD2_1 + y1 * SA.MyFOV.CD2_2 + image_dec0
 
         'get rid of decimals for RA coordinates

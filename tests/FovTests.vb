@@ -68,10 +68,11 @@ Public Class FovTests
         fov.Show()
         fov.PictureBox1.Size = New Size(400, 300)
 
-        ' 100 pixels right of and 100 above the centre.
+        ' 100 pixels right of and 100 above the centre: 1.5 degrees of sky east-west, divided by
+        ' cos(-5.39) in RA.
         Raise(fov.PictureBox1, "MouseMove", New MouseEventArgs(MouseButtons.None, 0, 300, 50, 0))
         Assert.Equal({"100", "100"}, {fov.TextBox5.Text, fov.TextBox6.Text})
-        Assert.InRange(Sexagesimal(fov.TextBox2.Text) * 15, 86.81, 86.83)
+        Assert.InRange(Sexagesimal(fov.TextBox2.Text) * 15, 85.32, 85.33)
         Assert.StartsWith("-5 48 ", fov.TextBox1.Text)
         Assert.InRange(Sexagesimal(fov.TextBox1.Text), -4.1905, -4.1895)
         fov.Close()
