@@ -305,7 +305,7 @@ Module SA
                 dect_rad = Val(sr(1))
                 Dim sp() As String = Split(s2, ",")
                 pix = Val(sp(0))
-                rot_deg = Val(sp(2))
+                rot_deg = Val(sp(1))
         End Select
         asnr.Close()
 
@@ -327,7 +327,7 @@ Module SA
         MyFOV.arcsecPerPxel = pix
         MyFOV.rot_deg = rot_deg
         If rot_deg > 180 Then
-            rot_deg = 360 - rot_deg
+            MyFOV.rot_deg = 360 - rot_deg
         End If
         MyFOV.RA = SA_RA
         MyFOV.DEC = SA_DEC
@@ -538,7 +538,7 @@ Module SA
         GetInfo_Stellarium = ""
         Dim webcontent As String, testcontent As String
 
-        objUrlName = "http://" & StellariumURL & ":" & StellariumPort & "/api/objects/info?name=" & objName
+        objUrlName = "http://" & StellariumURL & ":" & StellariumPort & "/api/objects/info?name=" & Uri.EscapeDataString(objName)
         Try
             ' The page goes through a fixed file under C:\temp, and any failure to fetch or read
             ' it returns "".
@@ -565,6 +565,7 @@ Module SA
         End If
 
         loc = InStr(webcontent, "AR/Dec (J2000.0):")
+        If loc = 0 Then Exit Function
         ' The 17-character label plus the space after it are skipped.
         webcontent = Mid(webcontent, loc + 18)
         loc = InStr(webcontent, "<br>")
@@ -585,15 +586,15 @@ Module SA
     Public Function DownloadFile(_URL As [String], _SaveAs As [String]) As Integer
         If CheckAddress(_URL) Then
             Try
-                Dim myWebClient As New WebClient()
+                Using myWebClient As New WebClient()
 
-                myWebClient.Credentials = CredentialCache.DefaultCredentials
-                ' NoCacheNoStore makes every query fetch the current page rather than a cached
-                ' one.
-                myWebClient.CachePolicy = New RequestCachePolicy(RequestCacheLevel.NoCacheNoStore)
-                myWebClient.DownloadFile(_URL, _SaveAs)
-                DownloadFile = True
-                myWebClient.Dispose()
+                    myWebClient.Credentials = CredentialCache.DefaultCredentials
+                    ' NoCacheNoStore makes every query fetch the current page rather than a cached
+                    ' one.
+                    myWebClient.CachePolicy = New RequestCachePolicy(RequestCacheLevel.NoCacheNoStore)
+                    myWebClient.DownloadFile(_URL, _SaveAs)
+                    DownloadFile = True
+                End Using
             Catch ex As Exception
                 ' A partly written file is removed so a later read cannot pick up stale or broken
                 ' content.

@@ -78,7 +78,7 @@ Public Class PlateSolvingTests
     Public Sub TheAptReaderTakesOnlyValidFilesInEitherDecimalSeparator()
         Dim separator = SA.DecimalSeparator
         SA.DecimalSeparator = "."
-        Assert.True(SA.GetSAPosition(Write("ImageToSolve.apm", "1.4629337,-0.0940732" & vbLf & "1.5,0,12.5" & vbLf & "Valid")))
+        Assert.True(SA.GetSAPosition(Write("ImageToSolve.apm", "1.4629337,-0.0940732" & vbLf & "1.5,12.5" & vbLf & "Valid")))
         Assert.Equal("5 35 17 -6 36 36", Position())
         Assert.Equal(12.5F, SA.MyFOV.rot_deg)
 
@@ -87,7 +87,7 @@ Public Class PlateSolvingTests
         Assert.Equal("0 42 26 20 18 36", Position())
         SA.DecimalSeparator = separator
 
-        Assert.False(SA.GetSAPosition(Write("ImageToSolve.apm", "1.0,0.5" & vbLf & "1.5,0,12.5" & vbLf & "Invalid solution")))
+        Assert.False(SA.GetSAPosition(Write("ImageToSolve.apm", "1.0,0.5" & vbLf & "1.5,12.5" & vbLf & "Invalid solution")))
         Assert.Equal("0 42 26 20 18 36", Position())
     End Sub
 
