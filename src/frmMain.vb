@@ -56,11 +56,11 @@ Public Class frmMain
         SaStepX = 60 * SaSpeedConsole / 15 / 60   'arcminute per sec.
 
 
-        Do While deltaRA < -21600
-            deltaRA = deltaRA + 21600
+        Do While deltaRA < -720
+            deltaRA = deltaRA + 1440
         Loop
-        Do While deltaRA > 21600
-            deltaRA = deltaRA - 21600
+        Do While deltaRA > 720
+            deltaRA = deltaRA - 1440
         Loop
 
         DEC1 = GetArcminFormDec(Val(TextBox6.Text), Val(TextBox5.Text), Val(TextBox4.Text))
@@ -338,7 +338,7 @@ Public Class frmMain
             Label35.Text = "Magn:"
         Else
 
-            MyStar = NearStars(ii)
+            MyStar = stars(ii)
             MyStarIndex = ii
 
 
@@ -423,8 +423,8 @@ Public Class frmMain
         stars(1).tDECdiff = dDEC
 
 
-        ' Stores every star's RA and DEC difference from the target; the ranking loop below reads
-        ' tRADiff, so this pass must run first.
+        ' Stores every star's RA difference from the target, the short way round 0 h, and its DEC
+        ' difference; the ranking loop below reads tRADiff, so this pass must run first.
         For istar As Integer = 1 To NofStars
 
             RA1 = GetMinFromRA(stars(istar).RA.h, stars(istar).RA.m, stars(istar).RA.s)
@@ -433,12 +433,12 @@ Public Class frmMain
             DEC1 = GetArcminFormDec(stars(istar).DEC.deg, stars(istar).DEC.m, stars(istar).DEC.s)
             DEC2 = GetArcminFormDec(MObjects(ii).DEC.deg, MObjects(ii).DEC.m, MObjects(ii).DEC.s)
 
-            stars(istar).tRADiff = RA2 - RA1
+            stars(istar).tRADiff = (RA2 - RA1 + 2160) Mod 1440 - 720
             stars(istar).tDECdiff = (DEC2 - DEC1) / 60
 
 
             Dim DRA1 As Single
-            DRA1 = Math.Abs(RA2 - RA1)
+            DRA1 = Math.Abs(stars(istar).tRADiff)
 
 
             If DRA1 < dRA Then
@@ -452,16 +452,15 @@ Public Class frmMain
 
         olddra = dRA
 
-        ' Each slot starts from stars(1); a star replaces it only when its distance is larger than
-        ' the previous pick and smaller than the current candidate. The strict > passes over a
-        ' star at exactly the same distance as the previous pick.
+        ' Each slot takes the star nearest in RA whose distance is larger than the previous pick's.
+        ' The strict > passes over a star at exactly the same distance as the previous pick.
         For ns As Integer = 2 To 10
 
             NearStars(ns) = stars(1)
             ministar = 1
-            dRA = Math.Abs(stars(1).tRADiff)
+            dRA = Single.MaxValue
 
-            For istar As Integer = 2 To NofStars
+            For istar As Integer = 1 To NofStars
 
                 Dim DRA1 As Single
                 DRA1 = Math.Abs(stars(istar).tRADiff)
@@ -705,9 +704,10 @@ Public Class frmMain
 
     Private Sub Label38_Click(sender As System.Object, e As System.EventArgs) Handles Label38.Click
         Dim ss As String
-        ' Cancel returns an empty string, which is stored and gives DecCalib 0. The raw text,
-        ' comma included, goes into the settings; Load applies the same comma replacement.
+        ' Cancel returns an empty string and keeps the calibration. The raw text, comma included,
+        ' goes into the settings; Load applies the same comma replacement.
         ss = InputBox("Your DEC calibration in Deg./Turn :", Format(DecCalib, ""), Format(DecCalib, ""))
+        If ss = "" Then Exit Sub
         My.Settings("DecCalib") = ss
         ss = ss.Replace(",", ".")
         DecCalib = Val(ss)
@@ -790,9 +790,9 @@ Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Reads the planetarium's status page and fills the reference boxes. Only the "AR/Dec
-    ''' (J2000.0):" label is searched here. A missing marker passes Left or Mid a zero or negative
-    ''' argument, which throws, so the Catch reports any parse failure as a connection error.
+    ''' Reads the planetarium's status page and fills the reference boxes. The Italian, French and
+    ''' English coordinate labels are tried in turn. A missing marker passes Left or Mid a zero or
+    ''' negative argument, which throws, so the Catch reports any parse failure as a connection error.
     ''' </summary>
     Sub GetStellariumStatus()
 
@@ -848,14 +848,23 @@ Public Class frmMain
             End If
 
 
-            sl = InStr(fileString, "AR/Dec (J2000.0):")
+            Dim asearch As String = "AR/Dec (J2000.0):"
+            sl = InStr(fileString, asearch)
+            If sl = 0 Then
+                asearch = "AD/Déc (J2000.0):"
+                sl = InStr(fileString, asearch)
+                If sl = 0 Then
+                    asearch = "RA/Dec (J2000.0):"
+                    sl = InStr(fileString, asearch)
+                End If
+            End If
             If sl = 0 Then
                 Label40.Text = "??"
                 Label41.Text = "??"
                 Exit Sub
             End If
 
-            fileString = Mid(fileString, sl + Len("AR/Dec (J2000.0):"))
+            fileString = Mid(fileString, sl + Len(asearch))
             fileString = Trim(fileString)
             sl2 = InStr(fileString, "\")
 
@@ -943,7 +952,7 @@ Public Class frmMain
         Dim ris As String
         Dim cIdent As String
 
-        DownloadFile("http://simbad.u-strasbg.fr/simbad/sim-id?Ident=" & ObjectName, "C:\temp\pippo.txt")
+        DownloadFile("http://simbad.u-strasbg.fr/simbad/sim-id?Ident=" & Uri.EscapeDataString(ObjectName), "C:\temp\pippo.txt")
 
 
         s = My.Computer.FileSystem.ReadAllText("C:\temp\pippo.txt")
@@ -1012,7 +1021,7 @@ ended:
         Dim ris As String = ""
 
         Dim stellariumAdress As String
-        stellariumAdress = "http://" + StellariumURL + ":" + StellariumPort + "/api/objects/info?name=" + objSearchName
+        stellariumAdress = "http://" + StellariumURL + ":" + StellariumPort + "/api/objects/info?name=" + Uri.EscapeDataString(objSearchName)
 
         Dim response As System.Net.HttpWebResponse = Nothing
 
@@ -1410,12 +1419,12 @@ ended:
     End Sub
 
     ''' <summary>
-    ''' Reads the RA change back from TextBox13, so it depends on the last calcola. Int floors:
-    ''' "40.00" gives -1 h and 20 min, that is -60 + 20 = -40 minutes.
+    ''' Reads the RA change back from TextBox13, so it depends on the last calcola. Fix truncates,
+    ''' so hours and minutes keep one sign: "100.00" gives -1 h and -40 min.
     ''' </summary>
     Private Sub Button12_Click(sender As System.Object, e As System.EventArgs) Handles Button12.Click
 
-        Dim h_For_RA As Double = Int(-1 * Val(TextBox13.Text) / 60)
+        Dim h_For_RA As Double = Fix(-1 * Val(TextBox13.Text) / 60)
 
         Dim m_for_ra As Double = -1 * Val(TextBox13.Text) - (h_For_RA * 60)
 

@@ -11,6 +11,17 @@ Public Class ExternalTests
         Assert.True(WaitFor(Function() File.Exists(browser.Log) AndAlso File.ReadAllLines(browser.Log).Length = 2))
         Assert.Equal({"http://aladin.u-strasbg.fr/AladinLite/?target=M42&fov=6.7", "http://aladin.u-strasbg.fr/AladinLite/?target=eps+Ori&fov=20.0"},
                      File.ReadAllLines(browser.Log).OrderBy(Function(l) l.Length))
+
+        ' With every star listed, the reference is the catalogue's fifth star, Achernar.
+        SA.ShowAllStars = True
+        Try
+            f.ComboBox1.SelectedIndex = 4
+            f.Button4.PerformClick()
+        Finally
+            SA.ShowAllStars = False
+        End Try
+        Assert.True(WaitFor(Function() File.ReadAllLines(browser.Log).Length = 3))
+        Assert.Contains("http://aladin.u-strasbg.fr/AladinLite/?target=alf+Eri&fov=20.0", File.ReadAllLines(browser.Log))
     End Sub
 
     ''' <summary>

@@ -37,6 +37,13 @@ Public Class MainWindowTests
         Assert.Equal("turns away from N celestial Pole", f.Label31.Text)
         Settings.Reload()
         Assert.Equal(42, Settings.targetindex)
+
+        ' Near 0 h: the catalogue's first star, Alpheratz, is among the nearest, and so are stars
+        ' on the other side of 0 h.
+        SelectTarget(f, "M31")
+        Assert.Equal({"Diphda - Beta Cet", "Shedar - Alpha Cas", "Ankaa - Alpha Phe", "Alpheratz - Alpha And", "Achernar - Alpha Eri",
+                      "Hamal - Alpha Ari", "Markab - Alpha Peg", "Fomalhaut - Alpha PsA", "Polaris - Alpha UMi", "Acamar - Theta1 Eri"},
+                     f.ComboBox1.Items.Cast(Of String)())
     End Sub
 
     <Fact>
@@ -74,6 +81,10 @@ Public Class MainWindowTests
         Raise(f.TextBox2, "MouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
         f.Button1.PerformClick()
         Assert.Equal("34.82", f.TextBox13.Text)
+        ' From 23 h to 5 h 35 m the short way round, across 0 h.
+        f.TextBox1.Text = "23"
+        f.Button1.PerformClick()
+        Assert.Equal("394.82", f.TextBox13.Text)
     End Sub
 
     <Fact>
@@ -100,6 +111,13 @@ Public Class MainWindowTests
             Raise(f.Label38, "Click")
         End Using
 
+        Assert.Equal("3.5 Deg./Turn", f.Label38.Text)
+        Assert.Equal("1.2", f.Label30.Text)
+        Assert.Equal("3,5", Settings.DecCalib)
+
+        Using d As New Dialogs("Cancel")
+            Raise(f.Label38, "Click")
+        End Using
         Assert.Equal("3.5 Deg./Turn", f.Label38.Text)
         Assert.Equal("1.2", f.Label30.Text)
         Assert.Equal("3,5", Settings.DecCalib)

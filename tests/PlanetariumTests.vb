@@ -110,9 +110,11 @@ Public Class PlanetariumTests
         Assert.True(main.Button6.Visible)
     End Sub
 
-    <Fact>
-    Public Sub TheViewBecomesTheMountPosition()
-        server.Answer = Function(q) If(q = "/api/main/status", LocalServer.Recorded("status.json"), Nothing)
+    <Theory>
+    <InlineData("AR/Dec (J2000.0):")>
+    <InlineData("RA/Dec (J2000.0):")>
+    Public Sub TheViewBecomesTheMountPosition(label As String)
+        server.Answer = Function(q) If(q = "/api/main/status", LocalServer.Recorded("status.json").Replace("AR/Dec (J2000.0):", label), Nothing)
         main.Button9.PerformClick()
 
         Assert.Equal({"5h35m18.70s", "-5°23'27.1"}, {main.Label40.Text, main.Label41.Text})
