@@ -941,8 +941,8 @@ Public Class frmMain
 
     ''' <summary>
     ''' Fetches the SIMBAD identifier page into a file and extracts the J2000 coordinates as
-    ''' space-separated text, which Button5_Click splits on spaces. Returns "" when "(ep=J2000)" is
-    ''' absent.
+    ''' space-separated text, which Button5_Click splits on spaces. Returns "" when the page cannot
+    ''' be fetched or "(ep=J2000)" is absent.
     ''' </summary>
     Function GetSimbadObject(ObjectName As String) As String
 
@@ -952,7 +952,7 @@ Public Class frmMain
         Dim ris As String
         Dim cIdent As String
 
-        DownloadFile("http://simbad.u-strasbg.fr/simbad/sim-id?Ident=" & Uri.EscapeDataString(ObjectName), "C:\temp\pippo.txt")
+        If Not DownloadFile("http://simbad.u-strasbg.fr/simbad/sim-id?Ident=" & Uri.EscapeDataString(ObjectName), "C:\temp\pippo.txt") Then Return ""
 
 
         s = My.Computer.FileSystem.ReadAllText("C:\temp\pippo.txt")

@@ -81,6 +81,11 @@ Public Class PlanetariumTests
         Assert.Equal({"Error searching Stellarium", "Trying to search on SIMBAD database", " Not Found ", "Object not found"}, Search("Zorglub"))
         Assert.Equal(110, main.ComboBox2.Items.Count)
         Assert.False(main.Button6.Visible)
+
+        ' SIMBAD out of reach, as at a telescope with no network.
+        server.Dispose()
+        Assert.Equal({"Error searching Stellarium", "Trying to search on SIMBAD database", "Object not found"}, Search("Zorglub"))
+        Assert.Equal(110, main.ComboBox2.Items.Count)
     End Sub
 
     <Fact>
