@@ -133,7 +133,7 @@ Module SA
         Return bNew
     End Function
 
-    Public Function GetSAPositionASTAP(ByVal fn As Object) As Boolean
+    Public Function GetSAPositionASTAP(ByVal fn As String) As Boolean
         Dim vls As String
         Dim outfile As String
 
@@ -167,14 +167,14 @@ Module SA
             ' Degrees to sexagesimal hours, e.g. 83.82 deg / 15 = 5.588 h, so h = 5, m =
             ' Int(35.28) = 35, s = CInt(16.8) = 17.
             SA_RA.h = Int(ri / 15)
-            SA_RA.m = Int((ri / 15 - CDbl(SA_RA.h)) * 60)
-            SA_RA.s = CInt(((ri / 15 - CDbl(SA_RA.h)) * 60 - CDbl(SA_RA.m)) * 60)
+            SA_RA.m = Int((ri / 15 - SA_RA.h) * 60)
+            SA_RA.s = CInt(((ri / 15 - SA_RA.h) * 60 - SA_RA.m) * 60)
 
             ' Int rounds down, so a negative declination gets the next lower degree and positive
             ' minutes, e.g. -10.25 gives -11 deg 45 m 0 s.
             SA_DEC.deg = Int(di)
-            SA_DEC.m = Int((di - CDbl(SA_DEC.deg)) * 60)
-            SA_DEC.s = CInt(((di - CDbl(SA_DEC.deg)) * 60 - CDbl(SA_DEC.m)) * 60)
+            SA_DEC.m = Int((di - SA_DEC.deg) * 60)
+            SA_DEC.s = CInt(((di - SA_DEC.deg) * 60 - SA_DEC.m) * 60)
 
             MyFOV.arcsecPerPxelx = CSng(Val(f.GetKeyValue("ASTAP", "CDELT1")) * 3600)
             MyFOV.arcsecPerPxely = CSng(Val(f.GetKeyValue("ASTAP", "CDELT2")) * 3600)
@@ -245,12 +245,12 @@ Module SA
         MyFOV.rot_deg = CSng(Val(s6))
 
         SA_RA.h = Int(Rit / 15)
-        SA_RA.m = Int((Rit / 15 - CDbl(SA_RA.h)) * 60)
-        SA_RA.s = CInt(((Rit / 15 - CDbl(SA_RA.h)) * 60 - CDbl(SA_RA.m)) * 60)
+        SA_RA.m = Int((Rit / 15 - SA_RA.h) * 60)
+        SA_RA.s = CInt(((Rit / 15 - SA_RA.h) * 60 - SA_RA.m) * 60)
 
         SA_DEC.deg = Int(dect)
-        SA_DEC.m = Int((dect - CDbl(SA_DEC.deg)) * 60)
-        SA_DEC.s = CInt(((dect - CDbl(SA_DEC.deg)) * 60 - CDbl(SA_DEC.m)) * 60)
+        SA_DEC.m = Int((dect - SA_DEC.deg) * 60)
+        SA_DEC.s = CInt(((dect - SA_DEC.deg) * 60 - SA_DEC.m) * 60)
 
         MyFOV.RA = SA_RA
         MyFOV.DEC = SA_DEC
@@ -263,7 +263,7 @@ Module SA
 
     Public Function GetSAPosition(fn As String) As Boolean
 
-        Dim rit_rad As Single, dect_rad As Single, pix As Single, rot_deg As Single, aDecimalSeparator As String
+        Dim rit_rad As Single, dect_rad As Single, pix As Single, rot_deg As Single
         Dim asnr As StreamReader
 
         GetSAPosition = False
@@ -287,11 +287,10 @@ Module SA
             asnr.Close()
             Exit Function
         End If
-        aDecimalSeparator = DecimalSeparator
         ' With a comma decimal separator every number itself holds a comma, so the fields come in
         ' integer/fraction pairs and are rejoined with a period for Val, e.g. "1,4629,0,2054"
         ' gives 1.4629 and 0.2054.
-        Select Case aDecimalSeparator
+        Select Case DecimalSeparator
             Case ","
                 Dim sr() As String = Split(s1, ",")
                 rit_rad = Val(sr(0) & "." & sr(1))
@@ -315,12 +314,12 @@ Module SA
         dect = 360 * dect_rad / 6.28318
 
         SA_RA.h = Int(Rit / 15)
-        SA_RA.m = Int((Rit / 15 - CDbl(SA_RA.h)) * 60)
-        SA_RA.s = CInt(((Rit / 15 - CDbl(SA_RA.h)) * 60 - CDbl(SA_RA.m)) * 60)
+        SA_RA.m = Int((Rit / 15 - SA_RA.h) * 60)
+        SA_RA.s = CInt(((Rit / 15 - SA_RA.h) * 60 - SA_RA.m) * 60)
 
         SA_DEC.deg = Int(dect)
-        SA_DEC.m = Int((dect - CDbl(SA_DEC.deg)) * 60)
-        SA_DEC.s = CInt(((dect - CDbl(SA_DEC.deg)) * 60 - CDbl(SA_DEC.m)) * 60)
+        SA_DEC.m = Int((dect - SA_DEC.deg) * 60)
+        SA_DEC.s = CInt(((dect - SA_DEC.deg) * 60 - SA_DEC.m) * 60)
 
         MyFOV.ra_rad = rit_rad
         MyFOV.dec_rad = dect_rad
@@ -362,7 +361,7 @@ Module SA
 
         Else
             Try
-                System.Diagnostics.Process.Start(URL)
+                Process.Start(URL)
             Catch ex As Exception
                 ' Mono on Linux cannot start a URL: the desktop's opener takes it.
                 Process.Start("xdg-open", URL)
@@ -380,7 +379,7 @@ Module SA
     Public Function GetStars()
         Dim mfile As StreamReader
 
-        mfile = New StreamReader(System.Windows.Forms.Application.StartupPath & "\AllStars.txt")
+        mfile = New StreamReader(Application.StartupPath & "\AllStars.txt")
         Dim strFileLine As String = ""
 
         Do
@@ -416,7 +415,7 @@ Module SA
         Dim mfile As StreamReader
         Dim strFileLine As String = ""
 
-        mfile = New StreamReader(System.Windows.Forms.Application.StartupPath & "\MessierALL.txt")
+        mfile = New StreamReader(Application.StartupPath & "\MessierALL.txt")
         Do
             strFileLine = mfile.ReadLine
             If strFileLine Is Nothing Then Exit Do
@@ -478,7 +477,7 @@ Module SA
         Dim strFileLine As String = ""
         Dim tsline As String = ""
 
-        mfile = New StreamReader(System.Windows.Forms.Application.StartupPath & "\MessierALL.txt")
+        mfile = New StreamReader(Application.StartupPath & "\MessierALL.txt")
         ' Opened in append mode, so each call adds rows to the existing file.
         thtm = New StreamWriter("c:\temp\MessierALL.htm", True)
         Do
@@ -583,7 +582,7 @@ Module SA
         GetInfo_Stellarium = testcontent & "|" & objCC
 
     End Function
-    Public Function DownloadFile(_URL As [String], _SaveAs As [String]) As Integer
+    Public Function DownloadFile(_URL As String, _SaveAs As String) As Boolean
         If CheckAddress(_URL) Then
             Try
                 Using myWebClient As New WebClient()
