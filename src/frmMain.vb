@@ -4,19 +4,15 @@ Public Class frmMain
     ''' Right ascension as total minutes of time: 5h 27m 31s gives 300 + 27 + 0.517 = 327.52.
     ''' </summary>
     Function GetMinFromRA(hh As Integer, mm As Integer, ss As Integer) As Single
-        Dim myval As Single
-        myval = hh * 60 + mm + ss / 60
-        Return myval
+        Return hh * 60 + mm + ss / 60
     End Function
 
     ''' <summary>
     ''' Declination as total arcminutes: 28° 37' 15" gives 1680 + 37 + 0.25 = 1717.25. Minutes and
     ''' seconds are always added, so -5, 30, 0 gives -270.
     ''' </summary>
-    Function GetArcminFormDec(deg As Integer, am As Integer, ass As Integer) As Single
-        Dim myval As Single
-        myval = deg * 60 + am + ass / 60
-        Return myval
+    Function GetArcminFromDec(deg As Integer, am As Integer, ass As Integer) As Single
+        Return deg * 60 + am + ass / 60
     End Function
 
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
@@ -63,8 +59,8 @@ Public Class frmMain
             deltaRA = deltaRA - 1440
         Loop
 
-        DEC1 = GetArcminFormDec(Val(TextBox6.Text), Val(TextBox5.Text), Val(TextBox4.Text))
-        DEC2 = GetArcminFormDec(Val(TextBox9.Text), Val(TextBox8.Text), Val(TextBox7.Text))
+        DEC1 = GetArcminFromDec(Val(TextBox6.Text), Val(TextBox5.Text), Val(TextBox4.Text))
+        DEC2 = GetArcminFromDec(Val(TextBox9.Text), Val(TextBox8.Text), Val(TextBox7.Text))
         deltaDEC = (DEC2 - DEC1) / 60 ' to Degree
 
         Dim decm As Double
@@ -248,7 +244,7 @@ Public Class frmMain
 
     Private Sub frmMain_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
 
-        Dim path As String = System.Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData)
+        Dim path As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData)
         path += "\SAManualGoTo"
 
         If System.IO.Directory.Exists(path) = False Then
@@ -324,7 +320,7 @@ Public Class frmMain
         ii = ComboBox1.SelectedIndex + 1
         If ShowAllStars = False Then
             MyStarN = NearStars(ii)
-            MystarIndexn = ii
+            MyStarIndexN = ii
             TextBox1.Text = Format(NearStars(ii).RA.h, "")
             TextBox2.Text = Format(NearStars(ii).RA.m, "")
             TextBox3.Text = Format(NearStars(ii).RA.s, "")
@@ -416,8 +412,8 @@ Public Class frmMain
 
         NearStars(1) = stars(1)
 
-        DEC1 = GetArcminFormDec(stars(1).DEC.deg, stars(1).DEC.m, stars(1).DEC.s)
-        DEC2 = GetArcminFormDec(MObjects(1).DEC.deg, MObjects(1).DEC.m, MObjects(1).DEC.s)
+        DEC1 = GetArcminFromDec(stars(1).DEC.deg, stars(1).DEC.m, stars(1).DEC.s)
+        DEC2 = GetArcminFromDec(MObjects(1).DEC.deg, MObjects(1).DEC.m, MObjects(1).DEC.s)
         dDEC = (DEC2 - DEC1) / 60
 
         stars(1).tDECdiff = dDEC
@@ -430,8 +426,8 @@ Public Class frmMain
             RA1 = GetMinFromRA(stars(istar).RA.h, stars(istar).RA.m, stars(istar).RA.s)
             RA2 = GetMinFromRA(MObjects(ii).RA.h, MObjects(ii).RA.m, MObjects(ii).RA.s)
 
-            DEC1 = GetArcminFormDec(stars(istar).DEC.deg, stars(istar).DEC.m, stars(istar).DEC.s)
-            DEC2 = GetArcminFormDec(MObjects(ii).DEC.deg, MObjects(ii).DEC.m, MObjects(ii).DEC.s)
+            DEC1 = GetArcminFromDec(stars(istar).DEC.deg, stars(istar).DEC.m, stars(istar).DEC.s)
+            DEC2 = GetArcminFromDec(MObjects(ii).DEC.deg, MObjects(ii).DEC.m, MObjects(ii).DEC.s)
 
             stars(istar).tRADiff = (RA2 - RA1 + 2160) Mod 1440 - 720
             stars(istar).tDECdiff = (DEC2 - DEC1) / 60
@@ -952,7 +948,7 @@ Public Class frmMain
         Dim ris As String
         Dim cIdent As String
 
-        If Not DownloadFile("http://simbad.u-strasbg.fr/simbad/sim-id?Ident=" & Uri.EscapeDataString(ObjectName), "C:\temp\pippo.txt") Then Return ""
+        If Not DownloadFile(simbad & Uri.EscapeDataString(ObjectName), "C:\temp\pippo.txt") Then Return ""
 
 
         s = My.Computer.FileSystem.ReadAllText("C:\temp\pippo.txt")
