@@ -156,7 +156,7 @@ New Single() {0.001, 0.001, 0.001, 0, 1}}
 
     End Sub
 
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmFOV_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' The image must be loaded before the sizing below, which reads its dimensions.
         PictureBox1.Load(SA.MyFOV.imgpath)
         PictureBox1.Refresh()
