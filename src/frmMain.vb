@@ -786,9 +786,22 @@ Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Reads the planetarium's status page and fills the reference boxes. The Italian, French and
-    ''' English coordinate labels are tried in turn. A missing marker passes Left or Mid a zero or
-    ''' negative argument, which throws, so the Catch reports any parse failure as a connection error.
+    ''' Where the planetarium's page holds its J2000 coordinates label, or 0 when it has none. The
+    ''' Italian, French and English labels are tried in turn, and label is set to the one found.
+    ''' </summary>
+    Function FindCoordinatesLabel(page As String, ByRef label As String) As Integer
+        Dim at As Integer = 0
+        For Each label In {"AR/Dec (J2000.0):", "AD/Déc (J2000.0):", "RA/Dec (J2000.0):"}
+            at = InStr(page, label)
+            If at > 0 Then Exit For
+        Next
+        Return at
+    End Function
+
+    ''' <summary>
+    ''' Reads the planetarium's status page and fills the reference boxes. A missing marker passes
+    ''' Left or Mid a zero or negative argument, which throws, so the Catch reports any parse failure
+    ''' as a connection error.
     ''' </summary>
     Sub GetStellariumStatus()
 
@@ -844,16 +857,8 @@ Public Class frmMain
             End If
 
 
-            Dim asearch As String = "AR/Dec (J2000.0):"
-            sl = InStr(fileString, asearch)
-            If sl = 0 Then
-                asearch = "AD/Déc (J2000.0):"
-                sl = InStr(fileString, asearch)
-                If sl = 0 Then
-                    asearch = "RA/Dec (J2000.0):"
-                    sl = InStr(fileString, asearch)
-                End If
-            End If
+            Dim asearch As String = ""
+            sl = FindCoordinatesLabel(fileString, asearch)
             If sl = 0 Then
                 Label40.Text = "??"
                 Label41.Text = "??"
@@ -1059,7 +1064,7 @@ ended:
                 End If
             End If
 
-            Dim asearch As String
+            Dim asearch As String = ""
             sl = InStr(fileString, "Magnitudine:")
             If sl > 0 Then
                 fileString = Mid(fileString, sl + 12)
@@ -1069,19 +1074,10 @@ ended:
                 Dim cmagn As String = Mid(fileString, 1, sl2 - 1)
             End If
 
-            asearch = "AR/Dec (J2000.0):"
-            sl = InStr(fileString, asearch)
+            sl = FindCoordinatesLabel(fileString, asearch)
             If sl = 0 Then
-                asearch = "AD/Déc (J2000.0):"
-                sl = InStr(fileString, asearch)
-                If sl = 0 Then
-                    asearch = "RA/Dec (J2000.0):"
-                    sl = InStr(fileString, asearch)
-                    If sl = 0 Then
-                        MsgBox("Cannot read data from Stellarium")
-                        Return ris
-                    End If
-                End If
+                MsgBox("Cannot read data from Stellarium")
+                Return ris
             End If
 
             fileString = Mid(fileString, sl + Len(asearch))
@@ -1202,19 +1198,10 @@ ended:
 
             End If
 
-            asearch = "AR/Dec (J2000.0):"
-            sl = InStr(fileString, asearch)
+            sl = FindCoordinatesLabel(fileString, asearch)
             If sl = 0 Then
-                asearch = "AD/Déc (J2000.0):"
-                sl = InStr(fileString, asearch)
-                If sl = 0 Then
-                    asearch = "RA/Dec (J2000.0):"
-                    sl = InStr(fileString, asearch)
-                    If sl = 0 Then
-                        MsgBox("Cannot read data from Stellarium")
-                        Return ris
-                    End If
-                End If
+                MsgBox("Cannot read data from Stellarium")
+                Return ris
             End If
 
             fileString = Mid(fileString, sl + Len(asearch))
